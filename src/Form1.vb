@@ -61,6 +61,9 @@ Partial Public Class Form1
         myDataGridTableStyle.GridColumnStyles.Add(FrmTxtCol)
 
         DataGrid1.TableStyles.Add(myDataGridTableStyle)
+        ' Binding to the still empty DataSet gives the grid a list manager, which Mono's
+        ' DataGrid.OnLeave needs when the focus leaves it before Load Data binds "Table1".
+        DataGrid1.SetDataBinding(myDataSet, "")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -106,9 +109,10 @@ Partial Public Class Form1
         ' cell recalculate the amount.
         If (OldRow = DataGrid1.CurrentCell.RowNumber And OldCol = DataGrid1.CurrentCell.ColumnNumber) Then
             With DataGrid1
-                ' Columns 2, 3 and 4 are Qty, Rate and Amount by position. Val gives 0 for
+                ' The quantity is the text typed in the Qty edit box (sender is the Qty column);
+                ' columns 3 and 4 are Rate and Amount by position. Val gives 0 for
                 ' non-numeric text, so a quantity of 3 at rate 25 gives 75.
-                .Item(.CurrentRowIndex, 4) = Val(.Item(.CurrentRowIndex, 2)) * Val(.Item(.CurrentRowIndex, 3))
+                .Item(.CurrentRowIndex, 4) = Val(sender.TextBox.Text) * Val(.Item(.CurrentRowIndex, 3))
             End With
             MsgBox("Event Fired")
         Else
