@@ -69,19 +69,24 @@ Partial Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim myDataColumn As DataColumn
 
-        'Create Columns for DataTable and Add to DataTable
-        myDataColumn = New DataColumn("ICode", Type.GetType("System.Int16"))
-        myDataTable.Columns.Add(myDataColumn)
-        myDataColumn = New DataColumn("Name", Type.GetType("System.String"))
-        myDataTable.Columns.Add(myDataColumn)
-        myDataColumn = New DataColumn("Qty", Type.GetType("System.Int16"))
-        myDataTable.Columns.Add(myDataColumn)
-        myDataColumn = New DataColumn("Rate", Type.GetType("System.Decimal"))
-        myDataTable.Columns.Add(myDataColumn)
-        myDataColumn = New DataColumn("Amount", Type.GetType("System.Decimal"))
-        myDataTable.Columns.Add(myDataColumn)
+        ' The columns and the table are made on the first click only; a later click
+        ' loads the five items afresh.
+        If myDataTable.Columns.Count = 0 Then
+            'Create Columns for DataTable and Add to DataTable
+            myDataColumn = New DataColumn("ICode", Type.GetType("System.Int16"))
+            myDataTable.Columns.Add(myDataColumn)
+            myDataColumn = New DataColumn("Name", Type.GetType("System.String"))
+            myDataTable.Columns.Add(myDataColumn)
+            myDataColumn = New DataColumn("Qty", Type.GetType("System.Int16"))
+            myDataTable.Columns.Add(myDataColumn)
+            myDataColumn = New DataColumn("Rate", Type.GetType("System.Decimal"))
+            myDataTable.Columns.Add(myDataColumn)
+            myDataColumn = New DataColumn("Amount", Type.GetType("System.Decimal"))
+            myDataTable.Columns.Add(myDataColumn)
 
-        myDataSet.Tables.Add(myDataTable)
+            myDataSet.Tables.Add(myDataTable)
+        End If
+        myDataTable.Rows.Clear()
 
         AddMenuItem(101, "Coffee", 4, 25)
         AddMenuItem(102, "Tamato Soup", 2, 20)

@@ -41,6 +41,9 @@ Public Class Form1Tests
         Dim grid As DataGrid = ShowForm(form)
         Try
             LoadData(form, grid)
+            ' A second click loads the same five items again.
+            grid(0, 4) = 0D
+            LoadData(form, grid)
             Assert.Equal(5, form.BindingContext(grid.DataSource, grid.DataMember).Count)
             Assert.Equal("Coffee", grid(0, 1))
             Assert.Equal(100D, grid(0, 4))
